@@ -179,7 +179,7 @@ Partial Public Class Form1
         If IsNumeric(TextBox10.Text) Then
             VerticalOffset = CDec(TextBox10.Text)
         Else
-            MsgBox("Substrate Thickness Is Not numeric")
+            MsgBox("Vertical Offset Is Not numeric")
             HasError = True
             TextBox10.Focus()
         End If
@@ -281,6 +281,12 @@ Partial Public Class Form1
                 PrintLine(1, "")
                 GenBoardBatten()
             End If
+            If RoofStyle = "Flat Roof" Then
+                GenFlatWall()
+            End If
+            If RoofStyle = "Corrugted" Then
+                GenCorrugated()
+            End If
             If RoofStyle = "SemiCircle" Or RoofStyle = "Diamond" Or RoofStyle = "Tab" Then
                 PrintLine(1, "//Section Width = " & ShingleWidth)
                 PrintLine(1, "//Section Height = " & ShingleHeight)
@@ -306,7 +312,15 @@ Partial Public Class Form1
         End If
     End Sub
 
+    ''' <summary>
+    ''' Writes the panel of GenBoardBatten without its battens: the substrate cube, turned the
+    ''' same way, with the same top bevel when CheckBox3 is checked.
+    ''' </summary>
     Sub GenFlatWall()
+        PrintPanelStart()
+        PrintLine(1, "}")
+        PrintTopBevel()
+        PrintLine(1, "}")
     End Sub
 
 

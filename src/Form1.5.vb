@@ -58,12 +58,7 @@ Partial Public Class Form1
         PrintLine(1, " ")
         PrintLine(1, " ")
 
-        PrintLine(1, "rotate([0,0,-90])")
-        PrintLine(1, "difference ()")
-        PrintLine(1, "{")
-        PrintLine(1, "union()")
-        PrintLine(1, "{")
-        PrintLine(1, "cube ([" & HouseWidth & ", " & HouseLength & "," & SubstrateThickness & "]);")
+        PrintPanelStart()
         PrintLine(1, " ")
         PrintLine(1, " ")
         PrintLine(1, " ")
@@ -100,6 +95,30 @@ Partial Public Class Form1
         ' instead of added to the panel.
         PrintLine(1, "}")
 
+        PrintTopBevel()
+        PrintLine(1, "}")
+
+    End Sub
+
+    ''' <summary>
+    ''' Opens the panel of GenBoardBatten, GenFlatWall and GenCorrugated: turned -90 degrees, a
+    ''' difference whose first part is a union holding the substrate cube. The caller adds to the
+    ''' union, closes it, writes what is cut away and closes the difference.
+    ''' </summary>
+    Sub PrintPanelStart()
+        PrintLine(1, "rotate([0,0,-90])")
+        PrintLine(1, "difference ()")
+        PrintLine(1, "{")
+        PrintLine(1, "union()")
+        PrintLine(1, "{")
+        PrintLine(1, "cube ([" & HouseWidth & ", " & HouseLength & "," & SubstrateThickness & "]);")
+    End Sub
+
+    ''' <summary>
+    ''' When CheckBox3 is checked, writes the wedge that the caller's difference cuts from the
+    ''' panel's y = HouseLength edge, sloped at RoofAngle.
+    ''' </summary>
+    Sub PrintTopBevel()
         If CheckBox3.Checked = True Then
             ThisBevel = RoofAngle
             PrintLine(1, "//ThisBevel = " & ThisBevel)
@@ -120,13 +139,34 @@ Partial Public Class Form1
             PrintLine(1, "   polygon(points =[ [0, 0], [" & SubstrateThickness + 0.01 & ", 0], [" & SubstrateThickness + 0.01 & ", " & 0 - TanLen & "], [0, 0] ]);")
 
         End If
-        PrintLine(1, "}")
-
     End Sub
 
+    ''' <summary>
+    ''' Writes the substrate panel with round-topped corrugations along its length, one every
+    ''' ShingleWidth (Section Width) across its width: each a cylinder centred on the panel's top
+    ''' face. Cubes right of and below the panel trim them to its edges, as GenSemicircle trims
+    ''' its shingles, and the top bevel is that of GenBoardBatten.
+    ''' </summary>
     Sub GenCorrugated()
+        Dim HorizontalPosition As Decimal
 
+        PrintPanelStart()
 
+        ' The first corrugation starts at x = 0; the last one may overhang x = HouseWidth.
+        HorizontalPosition = 0
+        While HorizontalPosition < HouseWidth
+            PrintLine(1, "translate([" & HorizontalPosition + ShingleWidth / 2 & ", 0, " & SubstrateThickness & "])")
+            PrintLine(1, "   rotate([-90, 0, 0]) cylinder(h = " & HouseLength & ", r = " & ShingleWidth / 2 & ");")
+            HorizontalPosition = HorizontalPosition + ShingleWidth
+        End While
+        PrintLine(1, "}   //end of union")
+
+        PrintLine(1, "translate([" & HouseWidth & ", 0, 0])")
+        PrintLine(1, "{cube([" & 2 * ShingleWidth & "," & HouseLength & ", " & SubstrateThickness + ShingleWidth & "]);}")
+        PrintLine(1, "translate([0, 0, " & 0 - ShingleWidth & "])")
+        PrintLine(1, "{cube([" & HouseWidth + 2 * ShingleWidth & "," & HouseLength & ", " & ShingleWidth & "]);}")
+        PrintTopBevel()
+        PrintLine(1, "}  //end of difference")
     End Sub
     Sub GenTab()
     End Sub
@@ -363,7 +403,23 @@ Partial Public Class Form1
 
     End Sub
 
+    ''' <summary>
+    ''' Emits one square-ended shingle: the rectangle from (0, 0) to (ShingleWidth, -ShingleHeight),
+    ''' closed on its first point.
+    ''' </summary>
     Sub printATab()
+        PrintLine(1, "{")
+        PrintLine(1, "   linear_extrude(" & ShingleThickness & ")")
+        PrintLine(1, "      polygon(points =[")
+
+        PrintLine(1, "[0, 0], ")
+        PrintLine(1, "[ " & ShingleWidth & ", 0], ")
+        PrintLine(1, "[ " & ShingleWidth & ", " & 0 - ShingleHeight & "], ")
+        PrintLine(1, "[ 0, " & 0 - ShingleHeight & "], ")
+        PrintLine(1, "[ 0, 0] ")
+        PrintLine(1, "]);")
+
+        PrintLine(1, "}")
     End Sub
 
     ''' <summary>
