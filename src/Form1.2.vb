@@ -29,9 +29,9 @@ Partial Public Class Form1
         ComboBox1.Items.Add("Sloped - 60.00" & Chr(176))
         ComboBox1.Items.Add("No Roof")
 
-        ComboBox2.Items.Add("1: Joists Only" & Chr(176))
-        ComboBox2.Items.Add("2: Joists & Cross Beam" & Chr(176))
-        ComboBox2.Items.Add("3: Joists Cross Beam & Upright" & Chr(176))
+        ComboBox2.Items.Add("1: Joists Only")
+        ComboBox2.Items.Add("2: Joists & Cross Beam")
+        ComboBox2.Items.Add("3: Joists Cross Beam & Upright")
 
         ComboBox2.Text = "2: Joists & Cross Beam"
         ComboBox2.Visible = False
@@ -578,8 +578,7 @@ Partial Public Class Form1
             ' Notes holds status text, not a parameter, so it is left out of the file.
             If tb.Name = "Notes" Then Continue For
             TextLine = tb.Text
-            ' An empty field is written as NULL. Button4_Click copies values as read, so that
-            ' field reloads with the text NULL.
+            ' An empty field is written as NULL, which Button4_Click reads back as empty.
             If Len(TextLine) = 0 Then TextLine = "NULL"
             PrintLine(1, tb.Name & "|" & TextLine)
         Next
@@ -641,9 +640,8 @@ Partial Public Class Form1
             FileOpen(1, OFID, OpenMode.Input)
 
             While EOF(1) = False
-                ' Input ends a field at a comma as well as at a line end. A value containing a
-                ' comma comes back as two items, and the second has no "|".
-                Input(1, TextLine)
+                ' Reads a whole line, so a value containing a comma stays in one piece.
+                TextLine = LineInput(1)
 
                 ' Splits at the first "|" only, so any later "|" stays in the value.
                 ' "TextBox3|0.40" gives EQpos 9, Lfield "TextBox3" and Rfield "0.40". Values
@@ -665,7 +663,8 @@ Partial Public Class Form1
                     For Each tb As TextBox In Me.Controls.OfType(Of TextBox)
                         Dum3 = tb.Name
                         If Dum3 = Lfield Then
-                            tb.Text = Rfield
+                            ' Button3_Click writes an empty field as NULL.
+                            If Rfield = "NULL" Then tb.Text = "" Else tb.Text = Rfield
                         End If
                     Next
                 End If

@@ -228,6 +228,11 @@ Partial Public Class Form1
             RoofType = "No Roof"
             RoofAngle = 0
         End If
+        ' The rafter slopes divide by the sine of the angle, so rafters need a pitch.
+        If RoofStyle = "Rafter" And RoofAngle = 0 Then
+            MsgBox("Rafters need a Roof Pitch")
+            Return
+        End If
 
         MaxShingleLength = HouseLength
         Notes.Text = ""

@@ -59,7 +59,7 @@ Partial Public Class Form1
         ' 0.866 = 57.74. Near 90 degrees the cosine nears zero and the length grows without bound.
         NorthHypoSave = RafterSpan / 2 / Cos(RoofAngle / 360 * 2 * Pi)
         ' Horizontal cut width of a beam of height RafterBeamHeight on the slope. Example: height
-        ' 4 at 30 degrees gives 4 / 0.5 = 8. An angle of 0 makes the divisor zero.
+        ' 4 at 30 degrees gives 4 / 0.5 = 8. Button1_Click turns away an angle of 0.
         SouthWestHypoSave = (RafterBeamHeight) / Sin(CDec(RoofAngle) / 360 * 2 * Pi)
         ' The sine of the complement equals the cosine of the angle, so this is the vertical depth
         ' of the sloped beam: 4 / 0.866 = 4.62 at 30 degrees.
@@ -68,11 +68,11 @@ Partial Public Class Form1
 
         'setup the parts of the roof
         'set origin at the center of the north wall
-        IncrementY = (RafterRunLength - RafterBeamWidth) / (RafterCount - 1)
+        If RafterCount > 1 Then IncrementY = (RafterRunLength - RafterBeamWidth) / (RafterCount - 1)
         ' The loop subtracts IncrementY before each use, so starting one step ahead puts the first
         ' set at Y=0. Example: run 100, width 2 and 5 rafters give a step of 24.5 and sets at 0,
-        ' -24.5, -49, -73.5 and -98, so the last set ends flush with the run. A RafterCount of 1
-        ' makes the step divide by zero.
+        ' -24.5, -49, -73.5 and -98, so the last set ends flush with the run. A single set has no
+        ' step and stays at Y=0.
         BasePointY = 0 + IncrementY
 
         ' Adds the horizontal reach of the tail on both sides. Example: span 100, tail 10 and 30
@@ -176,7 +176,7 @@ Partial Public Class Form1
             WestYLastVal = WestY(4)
             PrintLine(1, "{")
 
-            PrintLine(1, "   translate([0, " & Format(BasePointY, "###.##") & ", 0])")
+            PrintLine(1, "   translate([0, " & Format(BasePointY, "###.##;;0") & ", 0])")
             PrintLine(1, "      rotate([90,0,0])")
             PrintLine(1, "      color([.5,.5,0])")
             PrintLine(1, "      linear_extrude(" & RafterBeamWidth & ")")

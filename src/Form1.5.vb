@@ -189,10 +189,9 @@ Partial Public Class Form1
         Dim StartHorizontalPosition As Decimal
         Dim ShingleCount As Integer
 
-        ' Assigning the Decimal quotient to an Integer rounds half to even instead of truncating,
-        ' so ThisWidth can be negative: 100 / 40 = 2.5 gives 2 and ThisWidth 10, while 105 / 30 =
-        ' 3.5 gives 4 and ThisWidth -7.5.
-        ShingleCount = HouseWidth / ShingleWidth
+        ' Int drops the fraction, so ThisWidth is never negative: 100 / 40 = 2.5 gives 2 and
+        ' ThisWidth 10, and 105 / 30 = 3.5 gives 3 and ThisWidth 7.5.
+        ShingleCount = Int(HouseWidth / ShingleWidth)
         ThisWidth = (HouseWidth - (ShingleCount * ShingleWidth)) / 2
 
         ' The first inner increment adds one width and gutter back, so the first shingle lands at

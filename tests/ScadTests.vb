@@ -104,6 +104,10 @@ Public Class ScadTests
                     Assert.Equal(11, CountOf(scad, "[ 6.00, -5.00], " & vbCrLf & "[ 3.00, -8.00], " & vbCrLf & "[ 0, -5.00], "))
                 End If
             Next
+
+            ' 21 / 6 = 3.5 whole shingles: the row still starts left of the edge.
+            form.TextBox5.Text = "21"
+            Assert.Contains("translate([-1.50,8.00, 0  ])", WriteScad(form))
         End Using
     End Sub
 
@@ -140,6 +144,11 @@ Public Class ScadTests
             Assert.Equal(6, CountOf(scad, "End Of North Rafter Component"))
             Assert.Equal(0, CountOf(scad, "rafter support"))
             Assert.Equal(4, CountOf(scad, "cube(["))
+
+            form.TextBox17.Text = "1"
+            scad = WriteScad(form)
+            Assert.Equal(1, CountOf(scad, "//Rafter Set # "))
+            Assert.Contains("   translate([0, 0, 0])" & vbCrLf & "      rotate([90,0,0])" & vbCrLf & "      color([.5,.5,0])", scad)
         End Using
     End Sub
 
@@ -181,6 +190,10 @@ Public Class ScadTests
             form.TextBox10.Text = "6"
             form.TextBox21.Text = "5"
             Assert.Equal({"Rafter Spine Count must be between 2 And 4"}, Click(form.Button1, scad))
+            form.TextBox21.Text = "2"
+            form.RadioButton4.Checked = True
+            form.ComboBox1.SelectedIndex = 16
+            Assert.Equal({"Rafters need a Roof Pitch"}, Click(form.Button1, scad))
             Assert.False(File.Exists(scad))
         End Using
     End Sub

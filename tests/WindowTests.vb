@@ -85,6 +85,7 @@ Public Class WindowTests
     Public Sub SaveAndReloadParameters()
         Using form = StartForm()
             form.TextBox5.Text = "55.5"
+            form.TextBox9.Text = "1,5"
             form.TextBox14.Text = ""
             form.CheckBox1.Checked = True
             form.RadioButton6.Checked = True
@@ -116,8 +117,9 @@ Public Class WindowTests
             Assert.Equal("1", form.TextBox5.Text)
             Assert.True(form.RadioButton4.Checked)
 
-            Click(form.Button4, cfg)
+            Assert.Empty(Click(form.Button4, cfg))
             Assert.Equal("55.5", form.TextBox5.Text)
+            Assert.Equal("1,5", form.TextBox9.Text)
             Assert.Equal("75.00", form.TextBox13.Text)
             Assert.True(form.CheckBox1.Checked AndAlso form.CheckBox3.Checked AndAlso form.RadioButton6.Checked)
             Assert.Equal(pitch, form.ComboBox1.Text)
