@@ -337,7 +337,7 @@ Partial Public Class Form1
     Sub GenPillar()
         Dim CurrentPosition As Decimal
         Dim PillarGap As Decimal
-        Dim SupportHeight As Decimal
+        Dim SupportLength As Decimal
 
         CurrentPosition = 0
         PrintLine(1, "//Pillar Width = " & PillarWidth)
@@ -346,8 +346,8 @@ Partial Public Class Form1
         ' Brace length is the diagonal of a square with side SupportOffset, so a brace tilted 45
         ' degrees climbs SupportOffset and reaches SupportOffset sideways. Example: an offset of
         ' 10 gives about 14.14.
-        SupportHeight = CDec(Math.Sqrt(2 * (SupportOffset * SupportOffset)))
-        PrintLine(1, "//supportlength =" & SupportHeight)
+        SupportLength = CDec(Math.Sqrt(2 * (SupportOffset * SupportOffset)))
+        PrintLine(1, "//supportlength =" & SupportLength)
         If PillarCount > 1 Then
             ' Spreads the pillars so the first starts at 0 and the last ends at RafterRunLength.
             ' Example: run 100, width 10, four pillars gives (100 - 40) / 3 = 20, so the pillars
@@ -390,7 +390,7 @@ Partial Public Class Form1
                     PrintLine(1, "rotate([0,-45,0])")
                     PrintLine(1, "mirror([1,0,0])")
                     PrintLine(1, "color([0,1,0])")
-                    PrintLine(1, "cube([" & PillarWidth & ", " & PillarWidth & ", " & SupportHeight & "]);")
+                    PrintLine(1, "cube([" & PillarWidth & ", " & PillarWidth & ", " & SupportLength & "]);")
                     PrintLine(1, "}")
                 End If
                 If I < PillarCount Then
@@ -399,7 +399,7 @@ Partial Public Class Form1
                     PrintLine(1, "translate([" & CurrentPosition & ", 0, " & PillarHeight - SupportOffset & "])")
                     PrintLine(1, "rotate([0,45,0])")
                     PrintLine(1, "color([0,1,1])")
-                    PrintLine(1, "cube([" & PillarWidth & ", " & PillarWidth & ", " & SupportHeight & "]);")
+                    PrintLine(1, "cube([" & PillarWidth & ", " & PillarWidth & ", " & SupportLength & "]);")
                     PrintLine(1, "}")
 
                 End If

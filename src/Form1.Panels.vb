@@ -245,7 +245,7 @@ Partial Public Class Form1
                 End If
 
                 If RoofStyle = "Tab" Then
-                    Call printATab()
+                    Call PrintATab()
                 End If
 
                 PrintLine(1, "}")
@@ -406,7 +406,7 @@ Partial Public Class Form1
     ''' Emits one square-ended shingle: the rectangle from (0, 0) to (ShingleWidth, -ShingleHeight),
     ''' closed on its first point.
     ''' </summary>
-    Sub printATab()
+    Sub PrintATab()
         PrintLine(1, "{")
         PrintLine(1, "   linear_extrude(" & ShingleThickness & ")")
         PrintLine(1, "      polygon(points =[")

@@ -620,9 +620,9 @@ Partial Public Class Form1
         Dim Lfield As String = ""
         Dim Rfield As String = ""
         Dim Dumtype As String
-        Dim cfield As String = "|"
+        Dim Separator As String = "|"
         Dim Dum3 As String = ""
-        Dim EQpos As Integer
+        Dim SeparatorPos As Integer
         Dim FLAG As Boolean = False
 
         Notes.Text = ""
@@ -644,12 +644,12 @@ Partial Public Class Form1
                 TextLine = LineInput(1)
 
                 ' Splits at the first "|" only, so any later "|" stays in the value.
-                ' "TextBox3|0.40" gives EQpos 9, Lfield "TextBox3" and Rfield "0.40". Values
+                ' "TextBox3|0.40" gives SeparatorPos 9, Lfield "TextBox3" and Rfield "0.40". Values
                 ' longer than 999 characters are cut.
-                EQpos = InStr(TextLine, cfield)
-                If EQpos > 0 Then
-                    Lfield = Mid$(TextLine, 1, (EQpos - 1))
-                    Rfield = Mid$(TextLine, EQpos + 1, 999)
+                SeparatorPos = InStr(TextLine, Separator)
+                If SeparatorPos > 0 Then
+                    Lfield = Mid$(TextLine, 1, (SeparatorPos - 1))
+                    Rfield = Mid$(TextLine, SeparatorPos + 1, 999)
                 Else
                     ' Lfield and Rfield keep the previous line's values here. The checks below
                     ' then apply that earlier pair again.

@@ -18,7 +18,7 @@ Partial Public Class Form1
 
         'declare internal variables used in this sub
         Dim RoofAngleComplement As Decimal
-        Dim TempDec As Decimal
+        Dim SpineSlopeLength As Decimal
         Dim NorthHypoSave As Decimal
         Dim SouthWestHypoSave As Decimal
         Dim SouthEastHypoSave As Decimal
@@ -27,7 +27,7 @@ Partial Public Class Form1
         Dim IncrementY As Decimal
         Dim BasePointY As Decimal
         'set up the rotation of the rafter
-        Dim HorizRoation As Integer
+        Dim HorizRotation As Integer
         Dim VertRotation As Decimal
 
         RoofAngleComplement = 90 - RoofAngle
@@ -85,19 +85,19 @@ Partial Public Class Form1
 
         If RafterTailLength < 0.001 Then
             ' A tail under 0.001 counts as none and picks the other pair of rotations.
-            ' HorizRoation is an Integer, so a fractional angle is rounded on assignment, with
+            ' HorizRotation is an Integer, so a fractional angle is rounded on assignment, with
             ' halves going to the even number (22.5 becomes 22).
-            HorizRoation = RoofAngle
+            HorizRotation = RoofAngle
             VertRotation = 180
         Else
-            HorizRoation = 180 - RoofAngle
+            HorizRotation = 180 - RoofAngle
             VertRotation = 0
         End If
 
         PrintLine(1, "hypo = " & NorthHypoSave & ";")
         ' Written once, before the loop. Its brace closes at the very end, so every rafter and
         ' spine below gets the same rotation.
-        PrintLine(1, "rotate([" & VertRotation & ", " & HorizRoation & ", 0])  //start Of grand rotate")
+        PrintLine(1, "rotate([" & VertRotation & ", " & HorizRotation & ", 0])  //start Of grand rotate")
 
         PrintLine(1, "{")
 
@@ -614,12 +614,12 @@ Partial Public Class Form1
 
             ' Slope length less one beam height; the intermediate spines are spaced along it.
             ' Example: 57.74 - 4 = 53.74.
-            TempDec = NorthHypoSave - RafterBeamHeight
+            SpineSlopeLength = NorthHypoSave - RafterBeamHeight
 
             ' Halfway along that length from the west eave: X = -50 + 26.87 * 0.866 = -26.73 at
             ' height 26.87 * 0.5 = 13.43. The east cube reuses that height, mirrored in X.
-            SpineOffsetX = (0 - RafterSpan / 2) + ((TempDec / 2) * Cos((RoofAngle) / 360 * 2 * Pi))
-            SpineOffsetY = (TempDec / 2) * Sin((RoofAngle) / 360 * 2 * Pi)
+            SpineOffsetX = (0 - RafterSpan / 2) + ((SpineSlopeLength / 2) * Cos((RoofAngle) / 360 * 2 * Pi))
+            SpineOffsetY = (SpineSlopeLength / 2) * Sin((RoofAngle) / 360 * 2 * Pi)
 
             PrintLine(1, "{")
 
@@ -634,7 +634,7 @@ Partial Public Class Form1
             PrintLine(1, "}")
 
             'calculate the x  for the next single support
-            SpineOffsetX = (RafterSpan / 2) - ((TempDec / 2) * Cos((RoofAngle) / 360 * 2 * Pi))
+            SpineOffsetX = (RafterSpan / 2) - ((SpineSlopeLength / 2) * Cos((RoofAngle) / 360 * 2 * Pi))
 
             PrintLine(1, "{")
 
@@ -650,12 +650,12 @@ Partial Public Class Form1
             PrintLine(1, "")
             PrintLine(1, "")
             PrintLine(1, "// add a double spine between the upper and lower spines")
-            TempDec = NorthHypoSave - RafterBeamHeight
+            SpineSlopeLength = NorthHypoSave - RafterBeamHeight
 
             ' Thirds of the same length, 17.91 each. This gives X = -34.49 at height 8.96 here,
             ' and X = -18.98 at height 17.91 for the second pair.
-            SpineOffsetX = (0 - RafterSpan / 2) + ((TempDec / 3) * Cos((RoofAngle) / 360 * 2 * Pi))
-            SpineOffsetY = (TempDec / 3) * Sin((RoofAngle) / 360 * 2 * Pi)
+            SpineOffsetX = (0 - RafterSpan / 2) + ((SpineSlopeLength / 3) * Cos((RoofAngle) / 360 * 2 * Pi))
+            SpineOffsetY = (SpineSlopeLength / 3) * Sin((RoofAngle) / 360 * 2 * Pi)
 
             PrintLine(1, "{")
 
@@ -667,7 +667,7 @@ Partial Public Class Form1
 
 
             'calculate the x  for the next single support
-            SpineOffsetX = (RafterSpan / 2) - ((TempDec / 3) * Cos((RoofAngle) / 360 * 2 * Pi))
+            SpineOffsetX = (RafterSpan / 2) - ((SpineSlopeLength / 3) * Cos((RoofAngle) / 360 * 2 * Pi))
 
             PrintLine(1, "{")
 
@@ -679,8 +679,8 @@ Partial Public Class Form1
 
 
             PrintLine(1, "")
-            SpineOffsetX = (0 - RafterSpan / 2) + 2 * ((TempDec / 3) * Cos((RoofAngle) / 360 * 2 * Pi))
-            SpineOffsetY = ((TempDec / 3) * (2 * Sin((RoofAngle) / 360 * 2 * Pi)))
+            SpineOffsetX = (0 - RafterSpan / 2) + 2 * ((SpineSlopeLength / 3) * Cos((RoofAngle) / 360 * 2 * Pi))
+            SpineOffsetY = ((SpineSlopeLength / 3) * (2 * Sin((RoofAngle) / 360 * 2 * Pi)))
 
             PrintLine(1, "{")
 
@@ -691,7 +691,7 @@ Partial Public Class Form1
             PrintLine(1, "}")
 
             'print the second upper beam support
-            SpineOffsetX = RafterSpan / 2 - 2 * ((TempDec / 3) * Cos((RoofAngle) / 360 * 2 * Pi))
+            SpineOffsetX = RafterSpan / 2 - 2 * ((SpineSlopeLength / 3) * Cos((RoofAngle) / 360 * 2 * Pi))
 
             PrintLine(1, "{")
 
