@@ -117,11 +117,9 @@ Partial Public Class Form1
             TextBox20.Focus()
         End If
 
-        Dim SmallString As String
-        SmallString = Mid(ComboBox2.Text, 1, 1)
         ' Only the first character of the selection is read, so every ComboBox2 entry must start
         ' with its mode digit. Anything else makes CInt throw.
-        RafterMode = CInt(SmallString)
+        RafterMode = CInt(Mid(ComboBox2.Text, 1, 1))
         If IsNumeric(TextBox21.Text) Then
             RafterSpineCount = CInt(CDec(TextBox21.Text))
         Else

@@ -619,11 +619,8 @@ Partial Public Class Form1
         Dim TextLine As String = ""
         Dim Lfield As String = ""
         Dim Rfield As String = ""
-        Dim Dumtype As String
         Dim Separator As String = "|"
-        Dim Dum3 As String = ""
         Dim SeparatorPos As Integer
-        Dim FLAG As Boolean = False
 
         Notes.Text = ""
 
@@ -658,11 +655,9 @@ Partial Public Class Form1
 
                 '----------------------------------------------------
                 If Mid$(Lfield, 1, 7) = "TextBox" Then
-                    Dumtype = "TextBox"
 
                     For Each tb As TextBox In Me.Controls.OfType(Of TextBox)
-                        Dum3 = tb.Name
-                        If Dum3 = Lfield Then
+                        If tb.Name = Lfield Then
                             ' Button3_Click writes an empty field as NULL.
                             If Rfield = "NULL" Then tb.Text = "" Else tb.Text = Rfield
                         End If
@@ -670,12 +665,10 @@ Partial Public Class Form1
                 End If
 
                 If Mid$(Lfield, 1, 8) = "CheckBox" Then
-                    Dumtype = "Checkbox"
 
                     For Each cb As CheckBox In Me.Controls.OfType(Of CheckBox)
-                        Dum3 = cb.Name
 
-                        If Dum3 = Lfield Then
+                        If cb.Name = Lfield Then
                             ' Any other value leaves the check box unchanged.
                             If Rfield = "Checked" Then cb.Checked = True
                             If Rfield = "Unchecked" Then cb.Checked = False
@@ -700,11 +693,9 @@ Partial Public Class Form1
                 ' Combo boxes are saved last and applied here as their lines are met. Text that is
                 ' not a list entry is still accepted as the displayed text.
                 If Mid$(Lfield, 1, 8) = "ComboBox" Then
-                    Dumtype = "ComboBox"
 
                     For Each cbb As ComboBox In Me.Controls.OfType(Of ComboBox)
-                        Dum3 = cbb.Name
-                        If Dum3 = Lfield Then
+                        If cbb.Name = Lfield Then
                             cbb.Text = Rfield
                         End If
                     Next

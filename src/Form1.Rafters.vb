@@ -22,7 +22,6 @@ Partial Public Class Form1
         Dim NorthHypoSave As Decimal
         Dim SouthWestHypoSave As Decimal
         Dim SouthEastHypoSave As Decimal
-        Dim NorthtoSouthHypoSave As Decimal
 
         Dim IncrementY As Decimal
         Dim BasePointY As Decimal
@@ -60,11 +59,10 @@ Partial Public Class Form1
         NorthHypoSave = RafterSpan / 2 / Cos(RoofAngle / 360 * 2 * Pi)
         ' Horizontal cut width of a beam of height RafterBeamHeight on the slope. Example: height
         ' 4 at 30 degrees gives 4 / 0.5 = 8. Button1_Click turns away an angle of 0.
-        SouthWestHypoSave = (RafterBeamHeight) / Sin(CDec(RoofAngle) / 360 * 2 * Pi)
+        SouthWestHypoSave = (RafterBeamHeight) / Sin(RoofAngle / 360 * 2 * Pi)
         ' The sine of the complement equals the cosine of the angle, so this is the vertical depth
         ' of the sloped beam: 4 / 0.866 = 4.62 at 30 degrees.
-        SouthEastHypoSave = (RafterBeamHeight) / Sin(CDec(RoofAngleComplement) / 360 * 2 * Pi)
-        NorthtoSouthHypoSave = (RafterBeamHeight) / Tan(CDec(RoofAngle) / 360 * 2 * Pi)
+        SouthEastHypoSave = (RafterBeamHeight) / Sin(RoofAngleComplement / 360 * 2 * Pi)
 
         'setup the parts of the roof
         'set origin at the center of the north wall
@@ -316,15 +314,13 @@ Partial Public Class Form1
 
             RafterSupportOffset = SupportOffset
             Dim RafterTangent As Decimal
-            Dim RafterSineAngle As Decimal
-            RafterTangent = (RafterBeamHeight) / Tan(CDec(RoofAngle) / 360 * 2 * Pi)
-            RafterSineAngle = (RafterBeamHeight) / Sin(CDec(RoofAngle) / 360 * 2 * Pi)
+            RafterTangent = (RafterBeamHeight) / Tan(RoofAngle / 360 * 2 * Pi)
             PrintLine(1, "//RafterSpan = " & RafterSpan)
             PrintLine(1, "//RafterSupportOffset =" & RafterSupportOffset)
             PrintLine(1, "//RafterSupportTangent = " & RafterTangent)
             PrintLine(1, "//WestY(2) = " & WestY(2))
             PrintLine(1, "//WestY3Alternate = " & WestY3Alternate)
-            PrintLine(1, "//CDec(Roofangle = " & CDec(RoofAngle))
+            PrintLine(1, "//CDec(Roofangle = " & RoofAngle)
             PrintLine(1, "//RafterBeamHeight = " & RafterBeamHeight)
             ' Inner face of the west wall. Example: span 100 and wall 6 give -44.
             SupXL(1) = 0 - (RafterSpan / 2 - WallThickness)
@@ -338,10 +334,10 @@ Partial Public Class Form1
             ' Wall face plus the horizontal reach of the offset along the slope, plus the beam's
             ' cut width. Example: -44 + 0.866 * 8 + 8 = -29.07 for an offset of 8 at 30 degrees
             ' and height 4.
-            SupXL(3) = SupXL(1) + (Cos(CDec(RoofAngle) / 360 * 2 * Pi) * RafterSupportOffset) + ((RafterBeamHeight) / Sin(CDec(RoofAngle) / 360 * 2 * Pi))
+            SupXL(3) = SupXL(1) + (Cos(RoofAngle / 360 * 2 * Pi) * RafterSupportOffset) + ((RafterBeamHeight) / Sin(RoofAngle / 360 * 2 * Pi))
 
             ' Steps back by the cut width, to -37.07 in that example.
-            SupXL(4) = SupXL(3) - ((RafterBeamHeight) / Sin(CDec(RoofAngle) / 360 * 2 * Pi))
+            SupXL(4) = SupXL(3) - ((RafterBeamHeight) / Sin(RoofAngle / 360 * 2 * Pi))
 
             SupXL(5) = SupXL(1)
             'end of calculating TheLeft X array
@@ -352,11 +348,11 @@ Partial Public Class Form1
             PrintLine(1, "//WestY3Alternate = " & WestY3Alternate)
             ' Ridge height plus the vertical reach of the offset: 28.87 + 4 = 32.87 for the same
             ' numbers. SupYL(2) then adds the beam depth, giving 37.49.
-            SupYL(1) = WestY3Alternate + (Sin(CDec(RoofAngle) / 360 * 2 * Pi) * RafterSupportOffset)
+            SupYL(1) = WestY3Alternate + (Sin(RoofAngle / 360 * 2 * Pi) * RafterSupportOffset)
 
-            PrintLine(1, "//sinfunc = " & (Sin(CDec(RoofAngle) / 360 * 2 * Pi) * RafterSupportOffset))
+            PrintLine(1, "//sinfunc = " & (Sin(RoofAngle / 360 * 2 * Pi) * RafterSupportOffset))
 
-            SupYL(2) = SupYL(1) + ((RafterBeamHeight) / Cos(CDec(RoofAngle) / 360 * 2 * Pi))
+            SupYL(2) = SupYL(1) + ((RafterBeamHeight) / Cos(RoofAngle / 360 * 2 * Pi))
             SupYL(3) = WestY3Alternate
             SupYL(4) = SupYL(3)
             SupYL(5) = SupYL(1)
@@ -482,9 +478,6 @@ Partial Public Class Form1
         ' Same order as the SouthWest spine: only point 2 is raised, because SWY(3) is already
         ' computed.
         SWY(2) = SWY(2) + 1
-        Dim NorthOneSpYOffset As Decimal
-        NorthOneSpYOffset = RafterSpan / 2 * Sin((RoofAngle) / 360 * 2 * Pi)
-        NorthOneSpYOffset = WestY(3)
 
 
         PrintLine(1, "{")
